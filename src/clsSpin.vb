@@ -47,9 +47,10 @@ Public Class clsSpin
 
         If sSource.Contains("{") = False Then Return sSource
 
-        ' Only innermost groups match, so "{a|{b|c}}" takes two passes. The recursion ends only
-        ' when no "{" is left in the text.
+        ' Only innermost groups match, so "{a|{b|c}}" takes two passes. The recursion ends when
+        ' no group is left; braces out of order ("}a{") stay as they are.
         Dim regexObj As New Regex("{([^{}]*)}")
+        If Not regexObj.IsMatch(sSource) Then Return sSource
         For Each matchs In regexObj.Matches(sSource)
             sChoix = matchs.Groups(1).Value.Split("|")
             ' Match offsets come from the string before any replacement, so each group is found
@@ -109,7 +110,7 @@ Public Class clsSpin
 
         ' Each paragraph is spun on its own and the pieces are rejoined with CRLF.
         If bScissionParagraphes Then
-            aSource = sSource.Split(vbCrLf)
+            aSource = sSource.Split(New String() {vbCrLf}, StringSplitOptions.None)
 
             For i = 1 To iNombre
                 sTmp = ""
@@ -143,7 +144,7 @@ Public Class clsSpin
         ' Same as the overload above, but it reads the ScissionParagraphes property instead of a
         ' parameter.
         If _ScissionParagraphes Then
-            aSource = sSource.Split(vbCrLf)
+            aSource = sSource.Split(New String() {vbCrLf}, StringSplitOptions.None)
 
             For i = 1 To iNombre
                 sTmp = ""

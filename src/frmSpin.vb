@@ -998,7 +998,7 @@ Public Class frmSpin
                 End If
 
                 '  Lecture du texte pour affecter les titres de colonnes qui seront les variables
-                sTexte = oImp.txtImport.Text.Trim.Split(CChar(vbCr))
+                sTexte = oImp.txtImport.Text.Trim.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
                 Dim iNbLignes As Int16 = CShort(sTexte.Count)
                 Dim iNbColonnes As Int16
                 Dim sCELLULES() As String
