@@ -1418,7 +1418,7 @@ Public Class frmSpin
         End If
 
         Dim ranges As New List(Of Range)()
-        Dim oRegEx As New System.Text.RegularExpressions.Regex(sTexteRECH)
+        Dim oRegEx As New System.Text.RegularExpressions.Regex(sTexteRECH, iOptions)
         For Each oMatch As Match In oRegEx.Matches(tb.Text)
             ranges.Add(New Range(tb, tb.PositionToPlace(oMatch.Index), tb.PositionToPlace(oMatch.Index + oMatch.Length)))
         Next
