@@ -356,7 +356,7 @@ Partial Class frmSpin
         '
         Me.lblEtat.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.lblEtat.ForeColor = System.Drawing.Color.Red
-        Me.lblEtat.Location = New System.Drawing.Point(878, 468)
+        Me.lblEtat.Location = New System.Drawing.Point(732, 278)
         Me.lblEtat.Name = "lblEtat"
         Me.lblEtat.Size = New System.Drawing.Size(205, 18)
         Me.lblEtat.TabIndex = 6
