@@ -227,6 +227,7 @@ Namespace FastColoredTextBoxNS
                 Return MyBase.SelectedText.Length
             End Get
             Set(value As Integer)
+                MyBase.SelectionStart = SelectionStart      ' after a double-click Mono's setter would misplace the start
                 MyBase.SelectionLength = value
             End Set
         End Property
@@ -391,7 +392,12 @@ Namespace FastColoredTextBoxNS
                 Case Keys.Control Or Keys.Y : Redo()
                 Case Keys.Control Or Keys.F : ShowFindDialog()
                 Case Keys.Control Or Keys.H : ShowReplaceDialog()
-                Case Else : Return MyBase.ProcessCmdKey(msg, keyData)
+                Case Else
+                    If MyBase.ProcessCmdKey(msg, keyData) Then Return True
+                    ' the shortcuts of the box's context menu (Mono's controls leave them unhandled)
+                    Dim item As ToolStripMenuItem = ContextMenuStrip?.Items.OfType(Of ToolStripMenuItem)().FirstOrDefault(Function(i) i.Enabled AndAlso i.ShortcutKeys = keyData)
+                    If item Is Nothing Then Return False
+                    item.PerformClick()
             End Select
             Return True
         End Function
