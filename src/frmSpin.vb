@@ -83,6 +83,8 @@ Public Class frmSpin
                 oFlux.Close()
                 oFlux.Dispose()
 
+            Else
+                Throw New System.IO.FileNotFoundException("Le fichier " & sPath & " est introuvable.")
             End If
 
         Catch ex As Exception
@@ -308,7 +310,7 @@ Public Class frmSpin
                             If y > 0 Then
                                 sLigne &= vbTab
                             End If
-                            sLigne &= iCell.Value.ToString()
+                            sLigne &= CStr(iCell.Value)
                             y += 1
                         Next
                         .Variables.Add(sLigne)
@@ -1353,7 +1355,7 @@ Public Class frmSpin
                             If y > 0 Then
                                 sLigne &= vbTab
                             End If
-                            sLigne &= iCell.Value.ToString()
+                            sLigne &= CStr(iCell.Value)
                             y += 1
                         Next
                         .Variables.Add(sLigne)

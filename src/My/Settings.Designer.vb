@@ -21,6 +21,17 @@ Namespace My
             End If
         End Sub
 
+        ' Mono's Save writes a setting still at its default value as an empty value, read back as ""
+        ' or Color.Empty: there each value is set to itself first so that it is written out.
+        Public Overrides Sub Save()
+            If Global.System.Type.GetType("Mono.Runtime") IsNot Nothing Then
+                For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                    Me(p.Name) = Me(p.Name)
+                Next
+            End If
+            MyBase.Save()
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 If Not addedHandler Then
