@@ -1,8 +1,5 @@
 ' Test helper: runs an action and answers every modal window (MessageBox, ShowDialog) that opens
 ' meanwhile, so that no test hangs on one.
-' Modaux watches Application.OpenForms, which all threads share: tests must not run in parallel.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Friend Module Dialogues
 
     ''' <summary>Runs action; each new modal window is recorded by its caption, handed to gerer (which may fill it) and closed with what gerer returns.</summary>

@@ -61,8 +61,9 @@ Public Class ReglagesTests
 
             Dim s = NouveauSpin(p)
             Assert.Equal("chat, chien", s.txtStopwords.Text)
-            Dim style = CType(GetType(frmSpin).GetField("g_AccoladesStyle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(s), FastColoredTextBoxNS.TextStyle)
-            Assert.Equal(Color.Purple, CType(style.ForeBrush, SolidBrush).Color)
+            s.txtSpin.Text = "{a|b}"
+            s.txtSpin.Select(0, 1)
+            Assert.Equal(Color.Purple.ToArgb(), s.txtSpin.SelectionColor.ToArgb())
             s.txtSpin.Text = "Un"
             s.chkDansFichier.Checked = True
             s.txtFichier.Text = serie
