@@ -82,6 +82,11 @@ Public Class MiseAJourTests
                      Assert.Contains("http://exemple.test/briveLia.exe", texte)
                      Assert.Contains("- Export CSV", texte)
                      Assert.Equal({"0", "1"}, sauves)
+                     ' the same check at start, while AutoCheck is "1"
+                     Global.BriveLia.My.MySettings.Default.EcranDémarrage = False
+                     Dim demarrage As New frmSpinning()
+                     Assert.Equal({"Nouvelle version disponible !"}, Modaux(Sub() demarrage.Show()))
+                     demarrage.Close()
 
                      fichier = versionProgramme & vbCrLf & "01/04/2013" & vbCrLf & "http://exemple.test/briveLia.exe" & vbCrLf & vbCrLf & "- Export CSV"
                      Assert.Equal({"Rechercher les mises à jour"}, Modaux(Sub() principale.RechercherLesMisesÀJourToolStripMenuItem.PerformClick()))

@@ -392,6 +392,8 @@ Namespace FastColoredTextBoxNS
                 Case Keys.Control Or Keys.Y : Redo()
                 Case Keys.Control Or Keys.F : ShowFindDialog()
                 Case Keys.Control Or Keys.H : ShowReplaceDialog()
+                Case Keys.Control Or Keys.C, Keys.Control Or Keys.X, Keys.Control Or Keys.V, Keys.Control Or Keys.A
+                    Return MyBase.ProcessCmdKey(msg, keyData)
                 Case Else
                     If MyBase.ProcessCmdKey(msg, keyData) Then Return True
                     ' the shortcuts of the box's context menu (Mono's controls leave them unhandled)
