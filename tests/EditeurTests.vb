@@ -1,16 +1,5 @@
 Public Class EditeurTests
 
-    ' A spin window opened as the program opens it: Fichier > Nouveau projet de spin in the main window.
-    Private Shared Function NouveauSpin(ByRef principale As frmSpinning) As frmSpin
-        SaveSetting("briveLia", "Updates", "AutoCheck", "0")
-        principale = New frmSpinning()
-        Dim p As frmSpinning = principale
-        Modaux(Sub() p.Show())
-        principale.NouveauProjetDeSpinToolStripMenuItem.PerformClick()
-        Application.DoEvents()
-        Return CType(principale.ActiveMdiChild, frmSpin)
-    End Function
-
     ' Colour of the character at i; the selection is put back as it was.
     Private Shared Function Couleur(txt As RichTextBox, i As Integer) As Color
         Dim debut As Integer = txt.SelectionStart, longueur As Integer = txt.SelectionLength
@@ -21,8 +10,8 @@ Public Class EditeurTests
 
     <Fact>
     Public Sub UnNouveauProjetColoreLeMasterEtDitSonEtat()
-        Dim principale As frmSpinning = Nothing
-        Dim spin As frmSpin = NouveauSpin(principale), txt = spin.txtSpin
+        Dim spin As frmSpin = SpinTests.NouveauSpin(""), txt = spin.txtSpin
+        Dim principale = CType(spin.MdiParent, frmSpinning)
         Dim reglages = Global.BriveLia.My.MySettings.Default
 
         txt.SelectedText = "Je {dis|crie} %%nom%% {ici"
@@ -48,8 +37,8 @@ Public Class EditeurTests
 
     <Fact>
     Public Sub LeMenuDeLEditeurAnnuleCopieColleRechercheEtRemplace()
-        Dim principale As frmSpinning = Nothing
-        Dim spin As frmSpin = NouveauSpin(principale), txt = spin.txtSpin
+        Dim spin As frmSpin = SpinTests.NouveauSpin(""), txt = spin.txtSpin
+        Dim principale = CType(spin.MdiParent, frmSpinning)
         txt.SelectedText = "{Salut|Bonjour} toi"
         txt.SelectedText = " et moi"
         spin.ToolStripMenuAnnuler.PerformClick()

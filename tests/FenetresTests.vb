@@ -101,6 +101,11 @@ Friend Module Principale
         controle.GetType().GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(controle, {e})
     End Sub
 
+    ''' <summary>Clicks a link label's (first) link, as the user does.</summary>
+    Sub Cliquer(lien As LinkLabel)
+        Lever(lien, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(lien.Links(0)))
+    End Sub
+
     ''' <summary>Fills Mono's file dialog with a path and clicks its Save/Open button, as a user would.</summary>
     Function Choisir(f As Form, chemin As String) As DialogResult
         f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = chemin

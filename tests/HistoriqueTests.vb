@@ -13,7 +13,7 @@ Public Class HistoriqueTests
     End Function
 
     Private Shared Function Exporter(s As frmSpin, remplir As Action(Of frmExport)) As List(Of String)
-        Return Modaux(Sub() Lever(s.lnkHistoExporter, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(s.lnkHistoExporter.Links(0))),
+        Return Modaux(Sub() Cliquer(s.lnkHistoExporter),
             Function(f)
                 If TypeOf f Is frmExport Then remplir(CType(f, frmExport))
                 Return DialogResult.OK
@@ -31,7 +31,7 @@ Public Class HistoriqueTests
         Dim titres = Modaux(Sub() Lever(s.grdHisto, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0)),
             Function(f)
                 compte = CType(f, frmApercu).lblCount.Text
-                Lever(CType(f, frmApercu).lnkCopy, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(CType(f, frmApercu).lnkCopy.Links(0)))
+                Cliquer(CType(f, frmApercu).lnkCopy)
                 Return DialogResult.Cancel
             End Function)
         Assert.Equal({"Aperçu du spin"}, titres)
@@ -42,7 +42,7 @@ Public Class HistoriqueTests
         s.CopierToolStripMenuItem1.PerformClick()
         Assert.Equal("Salut", Clipboard.GetText())
 
-        Dim vider = Sub() Lever(s.lnkHistoClear, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(s.lnkHistoClear.Links(0)))
+        Dim vider = Sub() Cliquer(s.lnkHistoClear)
         Assert.Equal({"Suppression de l'historique"}, Modaux(vider, DialogResult.No))
         Assert.Equal(2, s.grdHisto.Rows.Count)
         Modaux(vider, DialogResult.Yes)

@@ -45,8 +45,7 @@ Public Class SpinTests
     Public Sub LeLienInterrogationExpliqueLeControleDeSimilarite()
         Dim f = NouveauSpin("")
         f.tabTrait.SelectedTab = f.tabParam
-        Dim clic = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim titres = Modaux(Sub() clic.Invoke(f.LinkLabel3, {New LinkLabelLinkClickedEventArgs(f.LinkLabel3.Links(0))}))
+        Dim titres = Modaux(Sub() Cliquer(f.LinkLabel3))
         Assert.Equal({"Quel algorithme pour le contrôle de similarité ?"}, titres)
         Fermer(f)
     End Sub

@@ -3,8 +3,7 @@ Public Class VariablesTests
     ''' <summary>Imports a table through the "Importer" link and frmImport (tab separator), as a user pasting it.</summary>
     Friend Shared Function Importer(f As frmSpin, sTable As String, bTitres As Boolean, Optional iSéparateur As Integer = 0) As List(Of String)
         f.tabTrait.SelectedTab = f.tabSpinVariable
-        Dim clic = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Return Modaux(Sub() clic.Invoke(f.lnkVarImporter, {New LinkLabelLinkClickedEventArgs(f.lnkVarImporter.Links(0))}),
+        Return Modaux(Sub() Cliquer(f.lnkVarImporter),
                       Function(d)
                           Dim imp = TryCast(d, frmImport)
                           If imp Is Nothing Then Return DialogResult.Yes

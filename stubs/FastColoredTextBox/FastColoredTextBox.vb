@@ -392,7 +392,7 @@ Namespace FastColoredTextBoxNS
                 Case Keys.Control Or Keys.Y : Redo()
                 Case Keys.Control Or Keys.F : ShowFindDialog()
                 Case Keys.Control Or Keys.H : ShowReplaceDialog()
-                Case Keys.Control Or Keys.C, Keys.Control Or Keys.X, Keys.Control Or Keys.V, Keys.Control Or Keys.A
+                Case Keys.Control Or Keys.C, Keys.Control Or Keys.X, Keys.Control Or Keys.V, Keys.Control Or Keys.A     ' the box's own clipboard keys, not the menu's
                     Return MyBase.ProcessCmdKey(msg, keyData)
                 Case Else
                     If MyBase.ProcessCmdKey(msg, keyData) Then Return True
