@@ -375,6 +375,22 @@ Namespace FastColoredTextBoxNS
             MyBase.OnTextChanged(New TextChangedEventArgs(New Range(Me, PositionToPlace(a), PositionToPlace(b))))
         End Sub
 
+        ' A double-click selects the word under the pointer (letters, digits, underscore) alone, not RichTextBox's word with its space or full stop.
+        Protected Overrides Sub OnDoubleClick(e As EventArgs)
+            Dim souris As MouseEventArgs = TryCast(e, MouseEventArgs)
+            Dim t As String = Text, debut As Integer = GetCharIndexFromPosition(If(souris Is Nothing, PointToClient(MousePosition), souris.Location))
+            Dim fin As Integer = debut
+            Dim mot As Func(Of Integer, Boolean) = Function(i) i >= 0 AndAlso i < t.Length AndAlso (Char.IsLetterOrDigit(t(i)) OrElse t(i) = "_"c)
+            Do While mot(debut - 1)
+                debut -= 1
+            Loop
+            Do While mot(fin)
+                fin += 1
+            Loop
+            [Select](debut, fin - debut)
+            MyBase.OnDoubleClick(e)
+        End Sub
+
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             Autocompletion?.Relancer()
