@@ -140,7 +140,7 @@ Public Class frmSpin
                                     grdVar.Columns.Add(Me.Normaliser(sLigneCourante, grdVar), sLigneCourante)
                                 Next
                             Else
-                                ReDim sCelluleTab(grdVar.ColumnCount)
+                                ReDim sCelluleTab(grdVar.ColumnCount - 1)
                                 '  Traitements à effectuer si c'est une ligne de valeur
                                 Dim k As Integer = 0
                                 For Each sLigneCourante In s.Split(CChar(vbTab))
@@ -1040,7 +1040,7 @@ Public Class frmSpin
                             Next
 
                             ' On lit dès maintenant la première ligne des valeurs
-                            Dim s(iNbColonnes) As String
+                            Dim s(iNbColonnes - 1) As String
                             Dim c As Integer = 0
                             For Each sColCour As String In sCELLULES
                                 If c <= grdVar.ColumnCount - 1 Then
@@ -1054,7 +1054,7 @@ Public Class frmSpin
                         End If
                     Else
                         '  Traitements à effectuer si c'est une ligne de valeur
-                        Dim s(iNbColonnes) As String
+                        Dim s(iNbColonnes - 1) As String
                         Dim c As Integer = 0
                         For Each sColCour As String In sCELLULES
                             s(c) = sColCour
@@ -1527,7 +1527,7 @@ Public Class frmSpin
         ' Parcours des variables existantes et affectation des variables
         For y As Integer = 1 To oGrid.ColumnCount
             sNom = oGrid.Columns(y - 1).Name
-            sRetour = sRetour.Replace("%%" & sNom & "%%", oGrid.Rows(iIndex).Cells(y - 1).Value.ToString.Replace(vbCrLf, "").Replace(vbLf, ""))
+            sRetour = sRetour.Replace("%%" & sNom & "%%", Convert.ToString(oGrid.Rows(iIndex).Cells(y - 1).Value).Replace(vbCrLf, "").Replace(vbLf, ""))
         Next
 
         Return sRetour
@@ -1616,7 +1616,7 @@ Public Class frmSpin
                     If y > 0 Then
                         sLigne &= vbTab
                     End If
-                    sLigne &= iCell.Value.ToString()
+                    sLigne &= CStr(iCell.Value)
                     y += 1
                 Next
                 sRetour &= vbCrLf & sLigne

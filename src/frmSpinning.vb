@@ -236,7 +236,7 @@ Public Class frmSpinning
 
     Private Sub QuitterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuitterToolStripMenuItem.Click
         ' Fermer briveLia
-        Application.Exit()
+        Me.Close()
     End Sub
 
     Private Sub ÀProposToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÀProposToolStripMenuItem.Click

@@ -20,9 +20,7 @@ Public Class ProjetTests
         s.nudSimAccept.Value = 0.55D
         s.chkDansFichier.Checked = True
         s.txtFichier.Text = "/tmp/serie.txt"
-        s.grdVar.Columns.Add("prenom", "prenom")
-        s.grdVar.Columns.Add("ville", "ville")
-        s.grdVar.Rows.Add("Paul") ' ville left empty
+        VariablesTests.Importer(s, "prenom" & vbTab & "ville" & vbLf & "Paul" & vbTab & "Brive" & vbLf & "Marie", True) ' Marie's ville left empty
         Dim titres = Modaux(Sub() p.EnregistrerSousToolStripMenuItem5.PerformClick(), Function(f) Choisir(f, chemin))
         Assert.Equal({"Sauvegarde du projet de spin"}, titres)
         Assert.Contains("<SOAP-ENV:Envelope", IO.File.ReadAllText(chemin))
@@ -35,7 +33,8 @@ Public Class ProjetTests
                      {r.Text, r.txtNom.Text, r.txtSpin.Text, r.txtFichier.Text, r.sPathProjet})
         Assert.Equal({25D, 0.55D}, {r.nudNbSpins.Value, r.nudSimAccept.Value})
         Assert.True(r.chkDansFichier.Checked And Not r.chkControleSimilaritéHisto.Checked)
-        Assert.Equal({"prenom", "ville", "Paul", ""}, {r.grdVar.Columns(0).Name, r.grdVar.Columns(1).Name, r.grdVar.Rows(0).Cells(0).Value, r.grdVar.Rows(0).Cells(1).Value})
+        Assert.Equal({"prenom", "ville"}, From c As DataGridViewColumn In r.grdVar.Columns Select c.Name)
+        Assert.Equal({"Paul", "Brive", "Marie", ""}, From l As DataGridViewRow In r.grdVar.Rows Where Not l.IsNewRow From c As DataGridViewCell In l.Cells Select c.Value)
         r.tabTrait.SelectedTab = r.tabHisto
         Assert.Equal("Salut", r.grdHisto.Rows.Cast(Of DataGridViewRow).Single().Cells(0).Value)
 
@@ -63,7 +62,13 @@ Public Class ProjetTests
         Assert.Equal({"Fermeture du projet", "Sauvegarde du projet de spin"}, titres)
         Assert.True(s.IsDisposed)
         Assert.True(IO.File.Exists(chemin))
-        Modaux(Sub() p.Close(), DialogResult.No)
+
+        ' Fichier > Quitter asks the same of each changed project: Annuler keeps the program open, Non ends it.
+        NouveauSpin(p).txtNom.Text = "Quitter"
+        Assert.Equal({"Fermeture du projet"}, Modaux(Sub() p.QuitterToolStripMenuItem.PerformClick(), DialogResult.Cancel))
+        Assert.False(p.IsDisposed)
+        Assert.Equal({"Fermeture du projet"}, Modaux(Sub() p.QuitterToolStripMenuItem.PerformClick(), DialogResult.No))
+        Assert.True(p.IsDisposed)
     End Sub
 
     <Fact>

@@ -19,9 +19,10 @@ Public Class VariablesTests
         Dim dossier = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
         Dim f = SpinTests.NouveauSpin("{Bonjour|Salut} ")
         ' Lines end with LF only, as Mono's TextBox gives them when a table is typed or pasted.
-        Dim titres = Importer(f, "Prénom" & vbTab & "Ville" & vbLf & "Héloïse" & vbTab & "Brive" & vbLf & "Paul" & vbTab & "Tulle", True)
+        ' Léa has no Ville: an empty value replaces its %%name%% with nothing.
+        Dim titres = Importer(f, "Prénom" & vbTab & "Ville" & vbLf & "Héloïse" & vbTab & "Brive" & vbLf & "Paul" & vbTab & "Tulle" & vbLf & "Léa", True)
         Assert.Equal({"Importation des variables"}, titres)
-        Assert.Equal(2, f.grdVar.Rows.Count - 1)
+        Assert.Equal(3, f.grdVar.Rows.Count - 1)
         Dim items = f.ctxMenu.Items.OfType(Of ToolStripMenuItem)().Where(Function(m) m.Available).ToDictionary(Function(m) m.Text)
         f.txtSpin.SelectionStart = f.txtSpin.TextLength
         items("%%prénom%%").PerformClick()
@@ -36,6 +37,12 @@ Public Class VariablesTests
         Dim cp1252 = Text.Encoding.GetEncoding(1252)
         Assert.Contains(IO.File.ReadAllText(IO.Path.Combine(dossier, "var1.txt"), cp1252), {"Bonjour Héloïse de Brive", "Salut Héloïse de Brive"})
         Assert.Contains(IO.File.ReadAllText(IO.Path.Combine(dossier, "var2.txt"), cp1252), {"Bonjour Paul de Tulle", "Salut Paul de Tulle"})
+        Assert.Contains(IO.File.ReadAllText(IO.Path.Combine(dossier, "var3.txt"), cp1252), {"Bonjour Léa de ", "Salut Léa de "})
+
+        ' The import window opens again on these variables and replaces them.
+        Assert.Equal({"Importation des variables", "Des données seront perdues"}, Importer(f, "Prénom" & vbTab & "Ville" & vbLf & "Marc" & vbTab & "Ussel", True))
+        Assert.Equal({"Opération terminée !"}, Modaux(Sub() f.cmdSpinVar.PerformClick()))
+        Assert.Contains(IO.File.ReadAllText(IO.Path.Combine(dossier, "var1.txt"), cp1252), {"Bonjour Marc de Ussel", "Salut Marc de Ussel"})
         SpinTests.Fermer(f)
     End Sub
 
