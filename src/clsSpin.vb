@@ -62,6 +62,8 @@ Public Class clsSpin
             sSource = sSource.Substring(0, i) + sChoix(_Rand.Next(0, sChoix.Length)) + sSource.Substring(i + matchs.Groups(0).Value.Length)
         Next
 
+        ' An empty result is the spin itself: spun again, "" would stand for the whole master text.
+        If sSource.Length = 0 Then Return sSource
         Return Aléatoire(sSource)
 
     End Function
@@ -115,7 +117,7 @@ Public Class clsSpin
             For i = 1 To iNombre
                 sTmp = ""
                 For Each s In aSource
-                    sTmp &= IIf(sTmp.Length > 0, vbCrLf, "") & Aléatoire(s)
+                    sTmp &= IIf(sTmp.Length > 0, vbCrLf, "") & If(s.Length > 0, Aléatoire(s), "")
                 Next
                 aRetour.Add(sTmp)
             Next
@@ -149,7 +151,7 @@ Public Class clsSpin
             For i = 1 To iNombre
                 sTmp = ""
                 For Each s In aSource
-                    sTmp &= IIf(sTmp.Length > 0, vbCrLf, "") & Aléatoire(s)
+                    sTmp &= IIf(sTmp.Length > 0, vbCrLf, "") & If(s.Length > 0, Aléatoire(s), "")
                 Next
                 aRetour.Add(sTmp)
             Next
@@ -233,6 +235,10 @@ Public Class clsSpin
     Public Function GetMaxSimRateFromHisto(Optional ByVal sTexte As String = "", Optional ByVal bSansStopWords As Boolean = False) As Single
 
         Dim s As String, f, fMax As Single
+
+        If sTexte.Length = 0 Then
+            sTexte = _Texte
+        End If
 
         ' An empty history returns 0.
         fMax = 0.0

@@ -63,7 +63,7 @@ Public Class frmSpin
     ' --------------------------------------------------------------------
     Private Sub Charger(ByVal sPath As String)
 
-        Dim oFlux As System.IO.Stream
+        Dim oFlux As System.IO.Stream = Nothing
         Dim oXML As New cFormatXML
 
         Try
@@ -89,6 +89,7 @@ Public Class frmSpin
 
         Catch ex As Exception
 
+            If oFlux IsNot Nothing Then oFlux.Close()
             Windows.Forms.MessageBox.Show("Une erreur s'est produite lors du chargement du projet :" & vbCrLf & ex.Message, "Chargement non effectué", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
 
@@ -240,12 +241,12 @@ Public Class frmSpin
 
     ' --------------------------------------------------------------------
     ' Nom: Sauvegarder
-    ' Type: Sub
+    ' Type: Function
     ' Visibilité: Private
     ' Rôle: enregistrer le projet (sous...)
     ' --------------------------------------------------------------------
 
-    Private Sub Sauvegarder()
+    Private Function Sauvegarder() As Boolean
 
         Dim oXML As New cFormatXML
         Dim oDial As New SaveFileDialog
@@ -340,6 +341,7 @@ Public Class frmSpin
 
                 ' On enregistre le fichier dans la liste des derniers ouverts
                 frmSpinning.Add2DerniersFichiers(sPathProjet)
+                Return True
 
             Catch ex As Exception
 
@@ -348,8 +350,9 @@ Public Class frmSpin
             End Try
 
         End If
+        Return False
 
-    End Sub
+    End Function
 
     Private Sub ClickVar(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
@@ -395,13 +398,12 @@ Public Class frmSpin
 
                     ' On enregistre le projet
                     ' --> s'il y a un projet en cours, on enregistre directement
+                    ' --> sauvegarde annulée ou en échec : le projet reste ouvert
                     If sPathProjet.Length > 0 Then
-                        Enregistrer()
+                        e.Cancel = Not Enregistrer()
                     Else
-                        Sauvegarder()
+                        e.Cancel = Not Sauvegarder()
                     End If
-
-                    e.Cancel = False
 
                 Case Windows.Forms.DialogResult.Cancel
 
@@ -433,12 +435,12 @@ Public Class frmSpin
                         txtSpin.SelectionStart -= 1
                         iLength += 1
                         txtSpin.SelectionLength = iLength
-                    Loop Until Not (Char.IsLetterOrDigit(txtSpin.Text.Chars(txtSpin.SelectionStart - 1)) Or txtSpin.Text.Chars(txtSpin.SelectionStart - 1) = "-"c) Or txtSpin.SelectionStart = 0
+                    Loop Until txtSpin.SelectionStart = 0 OrElse Not (Char.IsLetterOrDigit(txtSpin.Text.Chars(txtSpin.SelectionStart - 1)) Or txtSpin.Text.Chars(txtSpin.SelectionStart - 1) = "-"c)
 
                     Do
                         iLength += 1
                         txtSpin.SelectionLength = iLength
-                    Loop Until Not (Char.IsLetterOrDigit(txtSpin.Text.Chars(txtSpin.SelectionStart + txtSpin.SelectionLength)) Or txtSpin.Text.Chars(txtSpin.SelectionStart + txtSpin.SelectionLength) = "-"c) Or txtSpin.SelectionStart + txtSpin.SelectionLength = txtSpin.Text.Length
+                    Loop Until txtSpin.SelectionStart + txtSpin.SelectionLength = txtSpin.Text.Length OrElse Not (Char.IsLetterOrDigit(txtSpin.Text.Chars(txtSpin.SelectionStart + txtSpin.SelectionLength)) Or txtSpin.Text.Chars(txtSpin.SelectionStart + txtSpin.SelectionLength) = "-"c)
                 End If
 
                 If txtSpin.SelectedText.Contains(" ") Then
@@ -576,7 +578,10 @@ Public Class frmSpin
         End If
 
         ' Si il y a copie automatique dans le presse-papier, on y copie le résultat
-        If Me.chkCopieAuto.Checked Then My.Computer.Clipboard.SetText(Me.txtResult.Text)
+        ' SetText refuse un texte vide : une variante vide vide le presse-papier
+        If Me.chkCopieAuto.Checked Then
+            If Me.txtResult.Text.Length > 0 Then My.Computer.Clipboard.SetText(Me.txtResult.Text) Else My.Computer.Clipboard.Clear()
+        End If
         Spin.Historique.Add(Me.txtResult.Text)
         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -1010,7 +1015,10 @@ Public Class frmSpin
 
                 ' Réinitialisation des colonnes s'il y a déjà des données...
                 If grdVar.ColumnCount > 0 Then
-                    If MessageBox.Show("Il existe déjà des variables définies pour ce projet : si vous validez l'import, elles seront perdues !" & vbCrLf & vbCrLf & "Voulez-vous continuer ?", "Des données seront perdues", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+                    If MessageBox.Show("Il existe déjà des variables définies pour ce projet : si vous validez l'import, elles seront perdues !" & vbCrLf & vbCrLf & "Voulez-vous continuer ?", "Des données seront perdues", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                        oImp.Dispose()
+                        Exit Sub
+                    End If
                 End If
 
                 grdVar.Columns.Clear()
@@ -1295,12 +1303,12 @@ Public Class frmSpin
 
     ' --------------------------------------------------------------------
     ' Nom: Enregistrer
-    ' Type: Sub
+    ' Type: Function
     ' Visibilité: Public
     ' Rôle: enregistrer le projet
     ' --------------------------------------------------------------------
 
-    Public Sub Enregistrer()
+    Public Function Enregistrer() As Boolean
 
         If sPathProjet.Length > 0 Then
 
@@ -1385,6 +1393,7 @@ Public Class frmSpin
 
                 ' On enregistre le fichier dans la liste des derniers ouverts
                 frmSpinning.Add2DerniersFichiers(sPathProjet)
+                Return True
 
             Catch ex As Exception
 
@@ -1394,10 +1403,11 @@ Public Class frmSpin
 
         Else
             ' On doit enregistrer avec un path...
-            Sauvegarder()
+            Return Sauvegarder()
         End If
+        Return False
 
-    End Sub
+    End Function
 
     ' --------------------------------------------------------------------
     ' Nom: EnregistrerSous
@@ -1413,7 +1423,7 @@ Public Class frmSpin
 
     Public Function FindAll(ByVal sTexte As String, ByVal tb As FastColoredTextBox, Optional ByVal bMotEntier As Boolean = False, Optional ByVal bSensibleCasse As Boolean = False) As List(Of Range)
 
-        Dim sTexteRECH As String = sTexte
+        Dim sTexteRECH As String = Regex.Escape(sTexte)
         Dim iOptions As RegexOptions = CType(IIf(bSensibleCasse, RegexOptions.None, RegexOptions.IgnoreCase), RegexOptions)
         If bMotEntier Then
             sTexteRECH = "\b" & sTexteRECH & "\b"

@@ -118,7 +118,7 @@ Public Class frmSpinning
         ' After the loop iCpt is one past the last written key; keys from there up to 8 are
         ' blanked so the loader skips them. Example: 3 files write keys 1 to 3 and blank keys 4 to
         ' 8.
-        If iCpt < 8 Then
+        If iCpt <= 8 Then
             Dim c As Short
             For c = iCpt To 8
                 SaveSetting("briveLia", "LastFiles", c.ToString, "")

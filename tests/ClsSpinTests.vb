@@ -30,6 +30,8 @@ Public Class ClsSpinTests
         spin.ScissionParagraphes = False
         Assert.Contains(spin.GetNSpin(1, "{a|b" & vbCrLf & "c}")(0), {"a", "b" & vbCrLf & "c"})
         Assert.Equal("{a|b" & vbCrLf & "c}", spin.GetNSpin(1, True, "{a|b" & vbCrLf & "c}")(0))
+        ' A blank paragraph stays blank.
+        Assert.Equal("a" & vbCrLf & vbCrLf & "c", spin.GetNSpin(1, True, "{a|a}" & vbCrLf & vbCrLf & "c")(0))
     End Sub
 
     <Fact>

@@ -16,6 +16,7 @@ Public Class EditeurTests
 
         txt.SelectedText = "Je {dis|crie} %%nom%% {ici"
         Assert.Equal("Masterspin non valide : 2 × {   1 × }", spin.lblEtat.Text)
+        Assert.True(spin.lblEtat.Parent.ClientRectangle.Contains(spin.lblEtat.Bounds)) ' shown, not clipped
         Assert.Equal(txt.TextLength, txt.SelectionStart)
         Assert.Equal(txt.ForeColor.ToArgb(), Couleur(txt, 0).ToArgb())
         Assert.Equal(reglages.Accolades.ToArgb(), Couleur(txt, 3).ToArgb())

@@ -58,6 +58,15 @@ Public Class ProjetTests
         s.txtNom.Text = "Fermeture"
         Assert.Equal({"Fermeture du projet"}, Modaux(Sub() s.Close(), DialogResult.Cancel))
         Assert.False(s.IsDisposed)
+        ' Oui, then no save (dialog cancelled, or the file can't be written): the project stays open.
+        Assert.Equal({"Fermeture du projet", "Sauvegarde du projet de spin"}, Modaux(Sub() s.Close(), Function(f) If(f.Text = "Fermeture du projet", DialogResult.Yes, DialogResult.Cancel)))
+        Assert.False(s.IsDisposed)
+        Dim echec = NouveauSpin(p)
+        echec.txtNom.Text = "Échec"
+        echec.sPathProjet = "/tmp/absentB/projet.spin"
+        Assert.Equal({"Fermeture du projet", "Sauvegarde non effectuée"}, Modaux(Sub() echec.Close(), DialogResult.Yes))
+        Assert.False(echec.IsDisposed)
+        Modaux(Sub() echec.Close(), DialogResult.No)
         Dim titres = Modaux(Sub() s.Close(), Function(f) If(f.Text = "Fermeture du projet", DialogResult.Yes, Choisir(f, chemin)))
         Assert.Equal({"Fermeture du projet", "Sauvegarde du projet de spin"}, titres)
         Assert.True(s.IsDisposed)

@@ -38,6 +38,14 @@ Public Class SpinTests
         f.cmdSpin.PerformClick()
         f.cmdSpin.PerformClick()
         Assert.Equal({"chat", "chien", "oiseau"}, Historique(f).OrderBy(Function(s) s))
+        ' A group that may draw nothing gives an empty variant, not the master spun again.
+        f.txtSpin.Text = "{|chat}"
+        f.chkControleSimilaritéHisto.Checked = False
+        f.tabTrait.SelectedTab = f.tabSpinUnit
+        Dim vus As New HashSet(Of String)
+        For i = 1 To 40 : f.cmdSpin.PerformClick() : vus.Add(f.txtResult.Text) : Next
+        Assert.Equal({"", "chat"}, vus.OrderBy(Function(s) s))
+        Assert.Equal(f.txtResult.Text, Clipboard.GetText())
         Fermer(f)
     End Sub
 
