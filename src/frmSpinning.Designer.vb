@@ -27,11 +27,11 @@ Partial Class frmSpinning
         Me.FichierToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NouveauProjetDeSpinToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OuvrirUnProjetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EnregistrerToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EnregistrerSousToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EnregistrerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EnregistrerSousToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FermerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PréférencesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.OldFic1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.OldFic2 = New System.Windows.Forms.ToolStripMenuItem()
@@ -50,7 +50,7 @@ Partial Class frmSpinning
         Me.MosaïqueToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MosaïqueHorizontaleMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.toolStripMenuSepFen = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AideToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ÀProposToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.ChangelogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -61,7 +61,7 @@ Partial Class frmSpinning
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FichierToolStripMenuItem, Me.FenêtreToolStripMenuItem, Me.ToolStripMenuItem2})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FichierToolStripMenuItem, Me.FenêtreToolStripMenuItem, Me.AideToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1018, 24)
@@ -70,7 +70,7 @@ Partial Class frmSpinning
         '
         'FichierToolStripMenuItem
         '
-        Me.FichierToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NouveauProjetDeSpinToolStripMenuItem, Me.OuvrirUnProjetToolStripMenuItem, Me.EnregistrerToolStripMenuItem4, Me.EnregistrerSousToolStripMenuItem5, Me.FermerToolStripMenuItem, Me.ToolStripMenuItem1, Me.ToolStripMenuItem3, Me.ToolStripSeparator1, Me.OldFic1, Me.OldFic2, Me.OldFic3, Me.OldFic4, Me.OldFic5, Me.OldFic6, Me.OldFic7, Me.OldFic8, Me.sepOldFic, Me.QuitterToolStripMenuItem})
+        Me.FichierToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NouveauProjetDeSpinToolStripMenuItem, Me.OuvrirUnProjetToolStripMenuItem, Me.EnregistrerToolStripMenuItem, Me.EnregistrerSousToolStripMenuItem, Me.FermerToolStripMenuItem, Me.ToolStripMenuItem1, Me.PréférencesToolStripMenuItem, Me.ToolStripSeparator1, Me.OldFic1, Me.OldFic2, Me.OldFic3, Me.OldFic4, Me.OldFic5, Me.OldFic6, Me.OldFic7, Me.OldFic8, Me.sepOldFic, Me.QuitterToolStripMenuItem})
         Me.FichierToolStripMenuItem.Name = "FichierToolStripMenuItem"
         Me.FichierToolStripMenuItem.Size = New System.Drawing.Size(54, 20)
         Me.FichierToolStripMenuItem.Text = "&Fichier"
@@ -91,22 +91,22 @@ Partial Class frmSpinning
         Me.OuvrirUnProjetToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
         Me.OuvrirUnProjetToolStripMenuItem.Text = "&Ouvrir"
         '
-        'EnregistrerToolStripMenuItem4
+        'EnregistrerToolStripMenuItem
         '
-        Me.EnregistrerToolStripMenuItem4.Enabled = False
-        Me.EnregistrerToolStripMenuItem4.Image = CType(resources.GetObject("EnregistrerToolStripMenuItem4.Image"), System.Drawing.Image)
-        Me.EnregistrerToolStripMenuItem4.Name = "EnregistrerToolStripMenuItem4"
-        Me.EnregistrerToolStripMenuItem4.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
-        Me.EnregistrerToolStripMenuItem4.Size = New System.Drawing.Size(240, 22)
-        Me.EnregistrerToolStripMenuItem4.Text = "&Enregistrer"
+        Me.EnregistrerToolStripMenuItem.Enabled = False
+        Me.EnregistrerToolStripMenuItem.Image = CType(resources.GetObject("EnregistrerToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.EnregistrerToolStripMenuItem.Name = "EnregistrerToolStripMenuItem"
+        Me.EnregistrerToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.EnregistrerToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.EnregistrerToolStripMenuItem.Text = "&Enregistrer"
         '
-        'EnregistrerSousToolStripMenuItem5
+        'EnregistrerSousToolStripMenuItem
         '
-        Me.EnregistrerSousToolStripMenuItem5.Enabled = False
-        Me.EnregistrerSousToolStripMenuItem5.Image = CType(resources.GetObject("EnregistrerSousToolStripMenuItem5.Image"), System.Drawing.Image)
-        Me.EnregistrerSousToolStripMenuItem5.Name = "EnregistrerSousToolStripMenuItem5"
-        Me.EnregistrerSousToolStripMenuItem5.Size = New System.Drawing.Size(240, 22)
-        Me.EnregistrerSousToolStripMenuItem5.Text = "Enregistrer &sous..."
+        Me.EnregistrerSousToolStripMenuItem.Enabled = False
+        Me.EnregistrerSousToolStripMenuItem.Image = CType(resources.GetObject("EnregistrerSousToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.EnregistrerSousToolStripMenuItem.Name = "EnregistrerSousToolStripMenuItem"
+        Me.EnregistrerSousToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.EnregistrerSousToolStripMenuItem.Text = "Enregistrer &sous..."
         '
         'FermerToolStripMenuItem
         '
@@ -122,12 +122,12 @@ Partial Class frmSpinning
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(237, 6)
         '
-        'ToolStripMenuItem3
+        'PréférencesToolStripMenuItem
         '
-        Me.ToolStripMenuItem3.Image = CType(resources.GetObject("ToolStripMenuItem3.Image"), System.Drawing.Image)
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(240, 22)
-        Me.ToolStripMenuItem3.Text = "&Préférences..."
+        Me.PréférencesToolStripMenuItem.Image = CType(resources.GetObject("PréférencesToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.PréférencesToolStripMenuItem.Name = "PréférencesToolStripMenuItem"
+        Me.PréférencesToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.PréférencesToolStripMenuItem.Text = "&Préférences..."
         '
         'ToolStripSeparator1
         '
@@ -249,12 +249,12 @@ Partial Class frmSpinning
         Me.toolStripMenuSepFen.Size = New System.Drawing.Size(185, 6)
         Me.toolStripMenuSepFen.Visible = False
         '
-        'ToolStripMenuItem2
+        'AideToolStripMenuItem
         '
-        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÀProposToolStripMenuItem, Me.ToolStripSeparator2, Me.ChangelogToolStripMenuItem, Me.RechercherLesMisesÀJourToolStripMenuItem})
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(24, 20)
-        Me.ToolStripMenuItem2.Text = "?"
+        Me.AideToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÀProposToolStripMenuItem, Me.ToolStripSeparator2, Me.ChangelogToolStripMenuItem, Me.RechercherLesMisesÀJourToolStripMenuItem})
+        Me.AideToolStripMenuItem.Name = "AideToolStripMenuItem"
+        Me.AideToolStripMenuItem.Size = New System.Drawing.Size(24, 20)
+        Me.AideToolStripMenuItem.Text = "?"
         '
         'ÀProposToolStripMenuItem
         '
@@ -312,12 +312,12 @@ Partial Class frmSpinning
     Friend WithEvents FermerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents QuitterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ÀProposToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EnregistrerToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EnregistrerSousToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnregistrerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnregistrerSousToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ofdProjet As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PréférencesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ChangelogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator

@@ -261,8 +261,8 @@ Public Class frmSpinning
     Private Sub _TestMDIChildren()
         ' Verifier si une fenetre fille existe, activer/désactiver le menu Fermer
         Me.FermerToolStripMenuItem.Enabled = Me.MdiChildren.Length > 0
-        Me.EnregistrerSousToolStripMenuItem5.Enabled = Me.MdiChildren.Length > 0
-        Me.EnregistrerToolStripMenuItem4.Enabled = Me.MdiChildren.Length > 0
+        Me.EnregistrerSousToolStripMenuItem.Enabled = Me.MdiChildren.Length > 0
+        Me.EnregistrerToolStripMenuItem.Enabled = Me.MdiChildren.Length > 0
         Me.ToutFermerToolStripMenuItem.Enabled = Me.MdiChildren.Length > 0
 
         Me.CascadeToolStripMenuItem.Enabled = Me.MdiChildren.Length > 0
@@ -317,7 +317,7 @@ Public Class frmSpinning
         End If
     End Sub
 
-    Private Sub EnregistrerToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnregistrerToolStripMenuItem4.Click
+    Private Sub EnregistrerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnregistrerToolStripMenuItem.Click
         ' Enregistrer un projet de spin
         Try
             DirectCast(Me.ActiveMdiChild, frmSpin).Enregistrer()
@@ -327,7 +327,7 @@ Public Class frmSpinning
 
     End Sub
 
-    Private Sub EnregistrerSousToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnregistrerSousToolStripMenuItem5.Click
+    Private Sub EnregistrerSousToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnregistrerSousToolStripMenuItem.Click
         ' Enregistrer sous un projet de spin
         Try
             DirectCast(Me.ActiveMdiChild, frmSpin).EnregistrerSous()
@@ -346,7 +346,7 @@ Public Class frmSpinning
         _UpdateDerniersFichiers()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub PréférencesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PréférencesToolStripMenuItem.Click
         ' Lancer la boite de Préférences
         Dim frm As New frmPréférences()
         frm.ShowDialog()
@@ -420,7 +420,7 @@ Public Class frmSpinning
         LayoutMdi(MdiLayout.TileVertical)
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MosaïqueHorizontaleMenuItem.Click
+    Private Sub MosaïqueHorizontaleMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MosaïqueHorizontaleMenuItem.Click
         LayoutMdi(MdiLayout.TileHorizontal)
     End Sub
 

@@ -21,7 +21,7 @@ Public Class ProjetTests
         s.chkDansFichier.Checked = True
         s.txtFichier.Text = "/tmp/serie.txt"
         VariablesTests.Importer(s, "prenom" & vbTab & "ville" & vbLf & "Paul" & vbTab & "Brive" & vbLf & "Marie", True) ' Marie's ville left empty
-        Dim titres = Modaux(Sub() p.EnregistrerSousToolStripMenuItem5.PerformClick(), Function(f) Choisir(f, chemin))
+        Dim titres = Modaux(Sub() p.EnregistrerSousToolStripMenuItem.PerformClick(), Function(f) Choisir(f, chemin))
         Assert.Equal({"Sauvegarde du projet de spin"}, titres)
         Assert.Contains("<SOAP-ENV:Envelope", IO.File.ReadAllText(chemin))
         Modaux(Sub() s.Close(), DialogResult.No)
@@ -111,7 +111,7 @@ Public Class ProjetTests
         Dim s = NouveauSpin(p)
         s.txtNom.Text = "Récent"
         s.sPathProjet = chemin
-        Assert.Empty(Modaux(Sub() p.EnregistrerToolStripMenuItem4.PerformClick()))
+        Assert.Empty(Modaux(Sub() p.EnregistrerToolStripMenuItem.PerformClick()))
         p.Add2DerniersFichiers("/tmp/f5.spin")
         Modaux(Sub() p.Close(), DialogResult.No)
 

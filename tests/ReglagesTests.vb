@@ -44,7 +44,7 @@ Public Class ReglagesTests
         Dim p = MontrerPrincipale()
         Try
             Dim noms As New List(Of String)
-            Dim titres = Modaux(Sub() p.ToolStripMenuItem3.PerformClick(),
+            Dim titres = Modaux(Sub() p.PréférencesToolStripMenuItem.PerformClick(),
                 Function(f)
                     Dim grille = CType(f, frmPréférences).pgPref
                     For Each item As GridItem In grille.SelectedGridItem.Parent.GridItems
