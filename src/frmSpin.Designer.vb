@@ -28,7 +28,7 @@ Partial Class frmSpin
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.ctxHisto = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.CopierToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopierHistoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.chk1Fichier1Spin = New System.Windows.Forms.CheckBox()
         Me.chkVar1fichier1spin = New System.Windows.Forms.CheckBox()
@@ -93,7 +93,7 @@ Partial Class frmSpin
         Me.tabParam = New System.Windows.Forms.TabPage()
         Me.nudLimitHisto = New System.Windows.Forms.NumericUpDown()
         Me.lblLimitHisto = New System.Windows.Forms.Label()
-        Me.LinkLabel3 = New System.Windows.Forms.LinkLabel()
+        Me.lnkSimilarité = New System.Windows.Forms.LinkLabel()
         Me.txtStopwords = New System.Windows.Forms.TextBox()
         Me.lblStopWords = New System.Windows.Forms.Label()
         Me.chkFiltrageStopWords = New System.Windows.Forms.CheckBox()
@@ -120,15 +120,15 @@ Partial Class frmSpin
         '
         'ctxHisto
         '
-        Me.ctxHisto.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopierToolStripMenuItem1})
+        Me.ctxHisto.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopierHistoToolStripMenuItem})
         Me.ctxHisto.Name = "ctxHisto"
         Me.ctxHisto.Size = New System.Drawing.Size(110, 26)
         '
-        'CopierToolStripMenuItem1
+        'CopierHistoToolStripMenuItem
         '
-        Me.CopierToolStripMenuItem1.Name = "CopierToolStripMenuItem1"
-        Me.CopierToolStripMenuItem1.Size = New System.Drawing.Size(109, 22)
-        Me.CopierToolStripMenuItem1.Text = "Copier"
+        Me.CopierHistoToolStripMenuItem.Name = "CopierHistoToolStripMenuItem"
+        Me.CopierHistoToolStripMenuItem.Size = New System.Drawing.Size(109, 22)
+        Me.CopierHistoToolStripMenuItem.Text = "Copier"
         '
         'chk1Fichier1Spin
         '
@@ -813,7 +813,7 @@ Partial Class frmSpin
         '
         Me.tabParam.Controls.Add(Me.nudLimitHisto)
         Me.tabParam.Controls.Add(Me.lblLimitHisto)
-        Me.tabParam.Controls.Add(Me.LinkLabel3)
+        Me.tabParam.Controls.Add(Me.lnkSimilarité)
         Me.tabParam.Controls.Add(Me.txtStopwords)
         Me.tabParam.Controls.Add(Me.lblStopWords)
         Me.tabParam.Controls.Add(Me.chkFiltrageStopWords)
@@ -850,15 +850,15 @@ Partial Class frmSpin
         Me.lblLimitHisto.TabIndex = 15
         Me.lblLimitHisto.Text = "Nombre d'itérations avant arrêt"
         '
-        'LinkLabel3
+        'lnkSimilarité
         '
-        Me.LinkLabel3.AutoSize = True
-        Me.LinkLabel3.Location = New System.Drawing.Point(208, 17)
-        Me.LinkLabel3.Name = "LinkLabel3"
-        Me.LinkLabel3.Size = New System.Drawing.Size(13, 13)
-        Me.LinkLabel3.TabIndex = 14
-        Me.LinkLabel3.TabStop = True
-        Me.LinkLabel3.Text = "?"
+        Me.lnkSimilarité.AutoSize = True
+        Me.lnkSimilarité.Location = New System.Drawing.Point(208, 17)
+        Me.lnkSimilarité.Name = "lnkSimilarité"
+        Me.lnkSimilarité.Size = New System.Drawing.Size(13, 13)
+        Me.lnkSimilarité.TabIndex = 14
+        Me.lnkSimilarité.TabStop = True
+        Me.lnkSimilarité.Text = "?"
         '
         'txtStopwords
         '
@@ -953,7 +953,7 @@ Partial Class frmSpin
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SynonymesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ctxHisto As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents CopierToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopierHistoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents sfdVarFichier As System.Windows.Forms.SaveFileDialog
     Friend WithEvents sepLast As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
@@ -1008,7 +1008,7 @@ Partial Class frmSpin
     Friend WithEvents tabParam As System.Windows.Forms.TabPage
     Friend WithEvents nudLimitHisto As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblLimitHisto As System.Windows.Forms.Label
-    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkSimilarité As System.Windows.Forms.LinkLabel
     Friend WithEvents txtStopwords As System.Windows.Forms.TextBox
     Friend WithEvents lblStopWords As System.Windows.Forms.Label
     Friend WithEvents chkFiltrageStopWords As System.Windows.Forms.CheckBox

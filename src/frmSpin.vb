@@ -360,7 +360,7 @@ Public Class frmSpin
 
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+    Private Sub lnkSimilarité_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSimilarité.LinkClicked
         Dim sMsg As String = ""
         sMsg &= "Le contrôle de similarité est établi sur le mariage de deux algorithmes :" & vbCrLf
         sMsg &= "- la très connue distance de Levenshtein (nombre minimal de caractères qu'il faut supprimer, insérer ou remplacer pour passer d’une chaîne à l’autre)" & vbCrLf
@@ -616,7 +616,7 @@ Public Class frmSpin
             ' Gestion des libellés
             Me.lnkHistoClear.Enabled = (Me.grdHisto.Rows.Count > 0)
             Me.lnkHistoExporter.Enabled = (Me.grdHisto.Rows.Count > 0)
-            Me.CopierToolStripMenuItem1.Enabled = (Me.grdHisto.Rows.Count > 0)
+            Me.CopierHistoToolStripMenuItem.Enabled = (Me.grdHisto.Rows.Count > 0)
             Me.lblStatsHisto.Text = iCpt.ToString & " variantes générées - de " & iMinCar.ToString & " à " & iMaxCar.ToString & " " _
                 & "car. / de " & iMinMots.ToString & " à " & iMaxMots.ToString & " mots"
         End If
@@ -635,7 +635,7 @@ Public Class frmSpin
             ' Gestion des libellés
             Me.lnkHistoClear.Enabled = False
             Me.lnkHistoExporter.Enabled = False
-            Me.CopierToolStripMenuItem1.Enabled = False
+            Me.CopierHistoToolStripMenuItem.Enabled = False
             Me.lblStatsHisto.Text = "Aucun historique"
 
             Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
@@ -902,7 +902,7 @@ Public Class frmSpin
         End Try
     End Sub
 
-    Private Sub CopierToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopierToolStripMenuItem1.Click
+    Private Sub CopierHistoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopierHistoToolStripMenuItem.Click
         Try
             Clipboard.SetText(grdHisto.CurrentRow.Cells(0).Value.ToString)
         Catch ex As Exception
@@ -932,7 +932,7 @@ Public Class frmSpin
     End Sub
 
     Private Sub ctxHisto_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctxHisto.Opening
-        Me.CopierToolStripMenuItem1.Enabled = (grdHisto.Rows.Count > 0)
+        Me.CopierHistoToolStripMenuItem.Enabled = (grdHisto.Rows.Count > 0)
     End Sub
 
     Private Sub grdHisto_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdHisto.CellDoubleClick

@@ -39,7 +39,7 @@ Public Class HistoriqueTests
         Assert.Equal("Bonjour Paul !", Clipboard.GetText())
 
         s.grdHisto.CurrentCell = s.grdHisto.Rows(1).Cells(0)
-        s.CopierToolStripMenuItem1.PerformClick()
+        s.CopierHistoToolStripMenuItem.PerformClick()
         Assert.Equal("Salut", Clipboard.GetText())
 
         Dim vider = Sub() Cliquer(s.lnkHistoClear)

@@ -53,7 +53,7 @@ Public Class SpinTests
     Public Sub LeLienInterrogationExpliqueLeControleDeSimilarite()
         Dim f = NouveauSpin("")
         f.tabTrait.SelectedTab = f.tabParam
-        Dim titres = Modaux(Sub() Cliquer(f.LinkLabel3))
+        Dim titres = Modaux(Sub() Cliquer(f.lnkSimilarité))
         Assert.Equal({"Quel algorithme pour le contrôle de similarité ?"}, titres)
         Fermer(f)
     End Sub
