@@ -72,7 +72,6 @@ Public Class clsSpin
 
         Dim sTableau() As String
         Dim s As String
-        Dim res As ULong = 0
         Dim regexObj As New Regex("[\|]")
         Dim iCount As UInteger
         Dim nb As ULong = 1
@@ -86,7 +85,6 @@ Public Class clsSpin
         ' Each "}" closes a segment, and that segment's options are its "|" count plus one. "{a|b}
         ' {c|d|e}" gives segments "{a|b", " {c|d|e" and "", so 2*3*1 = 6.
         sTableau = sSource.Split("}")
-        res = sTableau.Length
 
         For Each s In sTableau
             iCount = regexObj.Matches(s).Count + 1
@@ -172,7 +170,7 @@ Public Class clsSpin
     Public Function Levenshtein(ByVal sTexteAComparer As String, Optional ByVal sTexteDeBase As String = "") As Integer
         Dim MatriceTableaux(0, 0) As Integer
         Dim s(), t() As String
-        Dim m, n, i, j, l, Valeur As Integer
+        Dim m, n, i, j, l As Integer
 
         If sTexteDeBase.Length = 0 Then
             sTexteDeBase = _Texte
@@ -211,8 +209,7 @@ Public Class clsSpin
                 End If
             Next i
         Next j
-        Valeur = MatriceTableaux(m, n)
-        Levenshtein = Valeur
+        Levenshtein = MatriceTableaux(m, n)
     End Function
 
     Public Function Compare(sTexteAComparer As String, Optional ByVal sTexteSource As String = "", Optional ByVal bSansStopWords As Boolean = False) As Single

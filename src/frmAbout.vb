@@ -19,7 +19,7 @@ Public Class frmAbout
     Private Sub lnkURL_Click(sender As System.Object, e As System.EventArgs) Handles lnkURL.Click
         Try
             ' Any failure to launch the link falls back to a message.
-            Dim MyDebug As System.Diagnostics.Process = System.Diagnostics.Process.Start(lnkURL.Text)
+            System.Diagnostics.Process.Start(lnkURL.Text)
         Catch ex As Exception
             MsgBox("Une erreur s'est produit ! Vous pouvez visiter dans votre navigateur préféré le site http://www.solrano.com", MsgBoxStyle.Exclamation, "Navigation impossible")
         End Try

@@ -588,7 +588,7 @@ Public Class frmSpin
     End Sub
 
     Private Sub tabTrait_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tabTrait.Selected
-        If CObj(e.TabPage) Is Me.tabHisto Then
+        If e.TabPage Is Me.tabHisto Then
 
             ' L'onglet historique vient d'être sélectionné : on affiche son contenu !
             Me.grdHisto.Rows.Clear()
@@ -922,7 +922,7 @@ Public Class frmSpin
                 Me.sepLast.Visible = True
             End If
 
-            Me.SynonymesToolStripMenuItem.Enabled = (txtSpin.SelectedText.Length > 0 And CBool(Spin.IsSingleText(txtSpin.SelectedText)))
+            Me.SynonymesToolStripMenuItem.Enabled = (txtSpin.SelectedText.Length > 0 And Spin.IsSingleText(txtSpin.SelectedText))
             Me.ToolStripMenuAnnuler.Enabled = txtSpin.UndoEnabled
             Me.ToolStripMenuRetablir.Enabled = txtSpin.RedoEnabled
 
@@ -1036,10 +1036,8 @@ Public Class frmSpin
                         '   on nommera les colonnes depuis ["Variable 1" jusqu'à "Variable n"]
                         If oImp.chkPremLigneTitres.Checked Then
                             ' On vient de traiter la ligne de titres : nommage des colonnes
-                            Dim iColIndex As Integer = 1
                             For Each sLigneCourante As String In sCELLULES
                                 grdVar.Columns.Add(Me.Normaliser(sLigneCourante, grdVar), sLigneCourante)
-                                iColIndex += 1
                             Next
                         Else
                             ' Création du tableau des variables en {Variable 1, Variable 2, etc.} selon le nombre de colonnes dispo
@@ -1651,13 +1649,13 @@ Public Class frmSpin
             Dim iTop, iLeft As Integer
             iTop = MousePosition.Y + 5
             iLeft = MousePosition.X - 100
-            frmListe = New frmSynonymes(Me.txtSpin.SelectedText, CBool(WORD_INSTALLED And Me.chkWord.Checked))
+            frmListe = New frmSynonymes(Me.txtSpin.SelectedText, WORD_INSTALLED And Me.chkWord.Checked)
             frmListe.Top = iTop
             frmListe.Left = iLeft
             frmListe.ShowDialog()
             If frmListe.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' Gestion des remplacements sur le master spin
-                Dim sTmp As String = CStr(frmListe.Synonymes(0))    ' Valeur par défaut (première valeur de la liste)
+                Dim sTmp As String = frmListe.Synonymes(0)    ' Valeur par défaut (première valeur de la liste)
                 If frmListe.chkTous.Checked = False Then
                     Dim sTexte As String = "{"
                     Dim iCpt As Integer = 0

@@ -308,11 +308,7 @@ Public Class frmSpinning
 
     Private Sub OuvrirUnProjetToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OuvrirUnProjetToolStripMenuItem.Click
         ' Ouvrir un projet de spin en lançant l'explorateur de fichiers
-        Dim sFichier As String = ""
-
-        Dim dlgRC As DialogResult = ofdProjet.ShowDialog
-
-        If dlgRC = Windows.Forms.DialogResult.OK Then
+        If ofdProjet.ShowDialog = Windows.Forms.DialogResult.OK Then
             OuvrirFichier(ofdProjet.FileName)
         End If
     End Sub
@@ -393,8 +389,7 @@ Public Class frmSpinning
             End If
         End If
 
-        Dim blnShowAboutDialog As Boolean = My.Settings.EcranDémarrage
-        If blnShowAboutDialog Then
+        If My.Settings.EcranDémarrage Then
             Dim frm As New frmPremiereUtilisation()
             frm.ShowDialog()
             frm.Dispose()
