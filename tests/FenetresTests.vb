@@ -1,4 +1,4 @@
-' The main window's own menus: Fenêtre (job 9), À propos (13), Changelog (14).
+' The main window's own menus: Fenêtre, À propos, Changelog.
 Public Class FenetresTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' The Historique tab of a spin project (job 6).
+' The Historique tab of a spin project.
 Public Class HistoriqueTests
 
     ''' <summary>A new project whose history holds the given variants, each spun by "Calculer un spin !".</summary>

@@ -1,4 +1,4 @@
-' Update check (JOBS.md item 15). The editor's site is out of reach, so web requests go through a proxy:
+' Update check. The editor's site is out of reach, so web requests go through a proxy:
 ' a listener on 127.0.0.1 that answers every request with the version file in "fichier". (A TcpListener:
 ' Mono's HttpListener matches a proxied request's host against its prefixes, so it cannot take these
 ' on 127.0.0.1 alone.)

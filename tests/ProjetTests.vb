@@ -1,4 +1,4 @@
-' Projects (job 7) and the recent-file list (job 8).
+' Projects and the recent-file list.
 Public Class ProjetTests
 
     Private Shared Function Temporaire(nom As String) As String

@@ -1,4 +1,4 @@
-' Settings and resources: the first-use screen's box, every form's resources, Préférences (job 12).
+' Settings and resources: the first-use screen's box, every form's resources, Préférences.
 Public Class ReglagesTests
 
     <Fact>
